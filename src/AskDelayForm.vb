@@ -1,0 +1,51 @@
+Public Class AskDelayForm
+
+    Private formCaption As String
+    Private tickCount As Integer = 5
+    Dim scheduler As ScheduleManager
+
+    Public Sub New(ByVal sm As ScheduleManager)
+        InitializeComponent()
+        SetGuiStrings()
+        scheduler = sm
+    End Sub
+
+    Private Sub SetGuiStrings()
+        formCaption = "Closing in {0} seconds"
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        ' The caption counts from 5 down to 0, one step per 1000 ms tick, and the sixth tick
+        ' closes the form.
+        Me.Text = String.Format(formCaption, tickCount)
+        tickCount -= 1
+        If tickCount = -1 Then
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub AskDelayForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lstApps.Items.Clear()
+        For Each si As ScheduleItem In scheduler.scheduleItemsToRun
+            lstApps.Items.Add(si.App, True)
+        Next
+        Button3.Select()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Empties the scheduler's own list, which cancels every listed application whatever its
+        ' check state.
+        scheduler.scheduleItemsToRun.Clear()
+    End Sub
+
+    Private Sub lstApps_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstApps.MouseDown
+        ' A click in the list stops the countdown, so the form stays open until it is closed by
+        ' hand.
+        Timer1.Stop()
+        Me.Text = "Auto starting applications"
+    End Sub
+End Class
