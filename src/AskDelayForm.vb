@@ -4,6 +4,9 @@ Public Class AskDelayForm
     Private tickCount As Integer = 5
     Dim scheduler As ScheduleManager
 
+    ''' <summary>
+    ''' Held so the dialog can reach the schedule; it is shown only when items are waiting to run.
+    ''' </summary>
     Public Sub New(ByVal sm As ScheduleManager)
         InitializeComponent()
         SetGuiStrings()

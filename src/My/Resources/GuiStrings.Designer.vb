@@ -45,7 +45,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string similar to About PELNERO IxvoRia.
+        '''  Looks up a localized string similar to About eldeTix.
         '''</summary>
         Friend Shared ReadOnly Property AboutCaption() As String
             Get
@@ -207,7 +207,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string similar to The &apos;All&apos; group is a special group that contains every service that exists on your system and can only be viewed.
+        '''  Looks up a localized string similar to All services must exist for group to be visible.
         '''</summary>
         Friend Shared ReadOnly Property MustHaveAll() As String
             Get
