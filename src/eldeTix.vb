@@ -80,10 +80,10 @@ Module eldeTix
                     groupTsmi.DropDownItems.Add(smItem)
                     AddServiceManagement(smItem)
                     blnRetVal = True
-                Else
-                    ' One missing service hides the whole group and skips its remaining services.
-                    ' Items already added stay in the hidden group, and blnRetVal may already be
-                    ' True from them.
+                ElseIf CBool(groupTsmi.Tag) Then
+                    ' Where mustHaveAll is true, one missing service hides the whole group and skips
+                    ' its remaining services. Items already added stay in the hidden group, and
+                    ' blnRetVal may already be True from them. Otherwise it is only left out.
                     groupTsmi.Visible = False
                     Exit For
                 End If
