@@ -66,6 +66,7 @@ Public Class ConfigFormTests
                                 form.btnDown.PerformClick()      ' Gamma, Alpha, Beta
                                 Assert.Equal({"Gamma", "Alpha", "Beta"}, rows.Cast(Of ListViewItem).Select(Function(r) r.Text))
                                 edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(1, "Web server")})
+                                edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(2, "Temp")})
                                 edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(2, "")})
                                 rows(0).Selected = True
                                 form.btnLeft.PerformClick()      ' Gamma goes

@@ -101,22 +101,26 @@ Friend Module Harness
 
     ''' <summary>
     ''' Runs action and hands each window that it opens to answer, which must close it; returns
-    ''' the windows in the order they opened.
+    ''' the windows in the order they opened. A window still open after five seconds is closed,
+    ''' and fails the test.
     ''' </summary>
     Public Function Answering(ByVal action As Action, ByVal answer As Action(Of Form)) As List(Of Form)
-        Dim seen As New List(Of Form)
+        Dim seen As New Dictionary(Of Form, Date)
         Dim failure As Exception = Nothing
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().ToArray()
-                                       If f.Visible AndAlso Not seen.Contains(f) Then
-                                           seen.Add(f)
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible).ToArray()
+                                       If Not seen.ContainsKey(f) Then
+                                           seen.Add(f, Date.Now)
                                            Try
                                                answer(f)
                                            Catch ex As Exception
                                                If failure Is Nothing Then failure = ex
                                                f.Close()
                                            End Try
+                                       ElseIf Date.Now - seen(f) > TimeSpan.FromSeconds(5) Then
+                                           If failure Is Nothing Then failure = New Exception(f.GetType().Name & " stayed open")
+                                           f.Close()
                                        End If
                                    Next
                                End Sub
@@ -128,7 +132,7 @@ Friend Module Harness
             timer.Dispose()
         End Try
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-        Return seen
+        Return seen.Keys.ToList()
     End Function
 
     Public Function Closing(ByVal action As Action) As List(Of Form)

@@ -89,10 +89,10 @@ Public Class MenuTests
                                Dim about = CType(f, AboutForm)
                                about.btnWebSite.PerformClick()
                                about.btnDonate.PerformClick()
-                               text = about.Label1.Text
+                               text = about.Label1.Text & about.btnWebSite.Text
                                about.Button2.PerformClick()
                            End Sub)
-                 Assert.Equal(Global.eldeTix.My.Resources.GuiStrings.AboutText, text)
+                 Assert.Equal(Global.eldeTix.My.Resources.GuiStrings.AboutText & "Web Site", text)
              End Sub)
     End Sub
 End Class

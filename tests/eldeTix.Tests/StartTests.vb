@@ -15,17 +15,23 @@ Public Class StartTests
                  eldeTix.scheduler = Nothing
 
                  ' Once the scheduler has started, Main is in its message loop: Exit ends it.
+                 Dim exitClicked As Date? = Nothing
                  Dim exiter As New Windows.Forms.Timer With {.Interval = 100}
                  AddHandler exiter.Tick, Sub()
-                                             If eldeTix.scheduler IsNot Nothing Then
-                                                 exiter.Stop()
+                                             If exitClicked Is Nothing AndAlso eldeTix.scheduler IsNot Nothing Then
+                                                 exitClicked = Date.Now
                                                  Item(Tray().Items, "Exit").PerformClick()
+                                             ElseIf Date.Now - exitClicked > TimeSpan.FromSeconds(5) Then
+                                                 Application.Exit()
                                              End If
                                          End Sub
                  exiter.Start()
                  Dim opened = Closing(AddressOf eldeTix.Main)
 
+                 exiter.Stop()
+                 Assert.True(Date.Now - exitClicked < TimeSpan.FromSeconds(5), "Exit did not end Main")
                  Assert.IsType(Of CreateConfigForm)(Assert.Single(opened))
+                 settings.Reload()
                  Assert.Equal(moved, settings.ManifestUrl)
                  Assert.Equal(Date.Today, settings.LastVersionCheck)
              End Sub)
