@@ -123,6 +123,7 @@ Module eldeTix
     End Sub
 
     Private Sub UpdaterLog(ByVal message As String) Handles AppUpdater.UpdaterLog
+        pelneroAppUpdater.Log.Msg(message)
     End Sub
 
     Private Sub TrayDoubleClick(ByVal sender As Object, ByVal e As EventArgs)
