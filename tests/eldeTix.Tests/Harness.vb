@@ -56,10 +56,9 @@ Friend Module Harness
         Return File.ReadAllLines(table).Select(Function(l) l.Split(ControlChars.Tab)).First(Function(f) f(0) = serviceName)(2)
     End Function
 
-    Public Function Config(ByVal groups As String) As Xml.XmlDocument
+    Public Sub Config(ByVal groups As String)
         eldeTix.settings.LoadXml("<?xml version=""1.0"" encoding=""utf-8"" ?><ExpectedServices>" & groups & "</ExpectedServices>")
-        Return eldeTix.settings
-    End Function
+    End Sub
 
     Public ReadOnly Property ConfigFile As String
         Get

@@ -53,12 +53,12 @@ Public Class MenuTests
                  Dim service = Item(Item(StartMenu().Items, "Web").DropDownItems, "Web server")
                  File.WriteAllText(table, File.ReadAllText(table).Replace("Running", "Stopped"))
                  Dim shown As String = Nothing
-                 Dim opened = Answering(Sub() service.DropDownItems(0).PerformClick(),
-                                        Sub(f)
-                                            Dim props = CType(f, ServiceProperties)
-                                            shown = props.lblServiceName.Text & " " & props.lblStatus.Text
-                                            props.btnOK.PerformClick()
-                                        End Sub)
+                 Answering(Sub() service.DropDownItems(0).PerformClick(),
+                           Sub(f)
+                               Dim props = CType(f, ServiceProperties)
+                               shown = props.lblServiceName.Text & " " & props.lblStatus.Text
+                               props.btnOK.PerformClick()
+                           End Sub)
                  Assert.Equal("A Stopped", shown)
              End Sub)
     End Sub
