@@ -30,7 +30,7 @@ Public Class AskDelayForm
     Private Sub AskDelayForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lstApps.Items.Clear()
         For Each si As ScheduleItem In scheduler.scheduleItemsToRun
-            lstApps.Items.Add(si.App, True)
+            lstApps.Items.Add(si, True)
         Next
         Button3.Select()
     End Sub
@@ -43,6 +43,19 @@ Public Class AskDelayForm
         ' Empties the scheduler's own list, which cancels every listed application whatever its
         ' check state.
         scheduler.scheduleItemsToRun.Clear()
+    End Sub
+
+    Private Sub lstApps_Format(ByVal sender As Object, ByVal e As System.Windows.Forms.ListControlConvertEventArgs) Handles lstApps.Format
+        ' Each entry is its own ScheduleItem, shown by its App, so that two entries with the same App
+        ' keep check states of their own.
+        e.Value = CType(e.ListItem, ScheduleItem).App
+    End Sub
+
+    Private Sub AskDelayForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Each application left unchecked is dropped from this run; the saved schedule keeps it.
+        For i As Integer = 0 To lstApps.Items.Count - 1
+            If Not lstApps.GetItemChecked(i) Then scheduler.scheduleItemsToRun.Remove(CType(lstApps.Items(i), ScheduleItem))
+        Next
     End Sub
 
     Private Sub lstApps_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstApps.MouseDown

@@ -85,6 +85,26 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
+    Public Sub An_item_unchecked_in_the_start_dialog_is_dropped_from_the_run_only()
+        OnUi(Sub()
+                 Dim shown As String = Nothing
+                 Dim sm = Scheduled(Touch("first") & Touch("second"),
+                                    Sub(f)
+                                        shown = f.lstApps.GetItemText(f.lstApps.Items(1))
+                                        ' Two clicks on the first box, as a user unchecks it.
+                                        Dim press As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+                                        For Each name In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseUp"}
+                                            GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lstApps, {press})
+                                        Next
+                                        f.Button3.PerformClick()
+                                    End Sub)
+                 Assert.Equal("/usr/bin/touch", shown)
+                 Assert.Equal("second", Assert.Single(sm.scheduleItemsToRun).Arg)
+                 Assert.Equal(2, sm.scheduleItems.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_tick_drops_started_items_and_stops_the_timer_when_none_is_left()
         OnUi(Sub()
                  NewTable("A|Alpha|Stopped")
