@@ -32,6 +32,9 @@ Module eldeTix
         AppUpdater.CheckUpdates(True)
         ' The check date is stored after CheckUpdates returns, whatever it found.
         My.Settings.LastVersionCheck = Date.Today
+        ' Stored even when unchanged: Mono saves a setting still at its default as empty, which
+        ' would leave the next check without an address.
+        My.Settings.ManifestUrl = AppUpdater.ManifestUrl
         My.Settings.Save()
 
         startScheduler()
@@ -312,6 +315,9 @@ Module eldeTix
     End Sub
 
     Private Sub ExitApplication()
+        ' The tray icon is taken down first: left up, it stays in the tray, and its finalizer removes
+        ' it only after the message loop has ended, which can crash or hang the exit.
+        notify.Visible = False
         Application.Exit()
     End Sub
 
