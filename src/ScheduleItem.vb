@@ -49,8 +49,10 @@ Public Class ScheduleItem
             Dim s = GetService(Me.App)
 
             If s IsNot Nothing Then
-                If s.Status = ServiceProcess.ServiceControllerStatus.Paused _
-                   Or s.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
+                ' The service manager starts only a Stopped service; a Paused one is continued.
+                If s.Status = ServiceProcess.ServiceControllerStatus.Paused Then
+                    s.Continue()
+                ElseIf s.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
                     s.Start()
                 End If
             End If

@@ -280,9 +280,9 @@ Module eldeTix
 
     Public Sub StopService(ByVal service As ServiceController)
         Try
-            ' Services that are Stopped or Paused are left alone; any other state, pending ones
+            ' Services that are Stopped are left alone; any other state, Paused and pending ones
             ' included, gets Stop.
-            If service.Status <> ServiceControllerStatus.Stopped And service.Status <> ServiceControllerStatus.Paused Then
+            If service.Status <> ServiceControllerStatus.Stopped Then
                 service.Stop()
                 ' After 15 seconds WaitForStatus throws System.ServiceProcess.TimeoutException,
                 ' which lands in the catch below as a failed stop.

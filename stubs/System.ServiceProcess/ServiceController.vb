@@ -72,7 +72,7 @@ Namespace Global.System.ServiceProcess
 
         Public Sub Start()
             Refresh()
-            If _status <> ServiceControllerStatus.Stopped AndAlso _status <> ServiceControllerStatus.Paused Then
+            If _status <> ServiceControllerStatus.Stopped Then
                 Throw New InvalidOperationException("Cannot start " & _serviceName & ": it is " & _status.ToString() & ".")
             End If
             WriteStatus(ServiceControllerStatus.Running)
@@ -92,6 +92,14 @@ Namespace Global.System.ServiceProcess
                 Throw New InvalidOperationException("Cannot pause " & _serviceName & ": it is " & _status.ToString() & ".")
             End If
             WriteStatus(ServiceControllerStatus.Paused)
+        End Sub
+
+        Public Sub [Continue]()
+            Refresh()
+            If _status <> ServiceControllerStatus.Paused Then
+                Throw New InvalidOperationException("Cannot continue " & _serviceName & ": it is " & _status.ToString() & ".")
+            End If
+            WriteStatus(ServiceControllerStatus.Running)
         End Sub
 
         Public Sub WaitForStatus(ByVal desiredStatus As ServiceControllerStatus, ByVal timeout As TimeSpan)

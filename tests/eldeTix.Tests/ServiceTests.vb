@@ -19,7 +19,7 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub StopService_leaves_stopped_and_paused_services_alone_and_stops_a_pending_one()
+    Public Sub StopService_leaves_stopped_services_alone_and_stops_paused_and_pending_ones()
         OnUi(Sub()
                  Dim table = NewTable("A|Alpha|Stopped", "B|Beta|Paused", "C|Gamma|StartPending")
                  Dim boxes = Closing(Sub()
@@ -28,7 +28,7 @@ Public Class ServiceTests
                                          Next
                                      End Sub)
                  Assert.Empty(boxes)
-                 Assert.Equal({"Stopped", "Paused", "Stopped"}, {"A", "B", "C"}.Select(Function(n) StatusIn(table, n)))
+                 Assert.Equal({"Stopped", "Stopped", "Stopped"}, {"A", "B", "C"}.Select(Function(n) StatusIn(table, n)))
              End Sub)
     End Sub
 
@@ -38,7 +38,7 @@ Public Class ServiceTests
                  Dim table = NewTable("A|Alpha|Running", "B|Beta|Running")
                  Config(Group)
                  Dim all = Item(Item(StartMenu().Items, "G").DropDownItems, "All")
-                 For Each action In {"Pause|Paused", "Start|Running", "Stop|Stopped", "Restart|Running"}
+                 For Each action In {"Pause|Paused", "Stop|Stopped", "Start|Running", "Restart|Running"}
                      Dim parts = action.Split("|"c)
                      Assert.Empty(Closing(Sub() Item(all.DropDownItems, parts(0)).PerformClick()))
                      Assert.Equal({parts(1), parts(1)}, {StatusIn(table, "A"), StatusIn(table, "B")})
