@@ -135,12 +135,14 @@ Public Class CreateConfigForm
         ' Remember, the topmost (descriptive) ListViewItem is SubItems(0)
         lvwServicesInGroup.Items.Clear()
         
-        Dim xp As String = String.Format("ServiceGroup[@name=""{0}""]", cboGroups.Text)
-        Dim group As XmlNode = eldeTix.settings.DocumentElement.SelectSingleNode(xp)
+        ' Names are compared as attribute values, so a quote in a name needs no escaping.
+        Dim group As XmlNode = eldeTix.settings.DocumentElement.SelectNodes("ServiceGroup").Cast(Of XmlElement)().FirstOrDefault(Function(g) g.GetAttribute("name") = cboGroups.Text)
+        ' currentGroup is set first: setting Checked raises CheckedChanged, which writes the flag
+        ' into currentGroup.
+        currentGroup = CType(group, XmlElement)
         ' mustHaveAll is written by XmlConvert as "true" or "false", which CType converts to
         ' Boolean.
         chkMustHaveAll.Checked = CType(group.Attributes("mustHaveAll").Value, Boolean)
-        currentGroup = CType(group, XmlElement)
         ' Only direct Service children, in document order; up and down rely on this order.
         For Each service As xmlNode In group.SelectNodes("./Service")
             Dim display As New ListViewItem(service.Attributes("displayName").Value)
@@ -159,12 +161,13 @@ Public Class CreateConfigForm
     End Sub
 
     private Sub lvwServicesInGroup_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles lvwServicesInGroup.AfterLabelEdit
-        ' Save the new Display Name. Enforce a non-null value, otherwise use the name value
+        ' Save the new Display Name. An empty one takes the name value; a cancelled edit (Label is
+        ' Nothing) keeps the display name as it was.
+        If e.Label Is Nothing Then Exit Sub
         Dim item As ListViewItem = lvwServicesInGroup.Items.Item(e.Item)
         ' SubItems(1) holds the name, which does not change while the display name in SubItems(0)
-        ' is edited.
-        Dim xp As String = String.Format("ServiceGroup/Service[@name=""{0}""]", item.SubItems(1).Text)
-        Dim node As XmlNode = eldeTix.settings.DocumentElement.SelectSingleNode(xp)
+        ' is edited. Only the shown group is searched, since a service may be in several groups.
+        Dim node As XmlNode = currentGroup.SelectNodes("Service").Cast(Of XmlElement)().FirstOrDefault(Function(s) s.GetAttribute("name") = item.SubItems(1).Text)
         if String.IsNullOrEmpty(e.Label) Then
             node.Attributes("displayName").Value = item.SubItems(1).Text
         Else
@@ -195,8 +198,8 @@ Public Class CreateConfigForm
             Return Nothing
         End If
         Dim item As ListViewItem = lvwServicesInGroup.SelectedItems.Item(0)
-        Dim xp As String = String.Format("ServiceGroup/Service[@name=""{0}""]", item.SubItems(1).Text)
-        Dim service as xmlnode = eldeTix.settings.DocumentElement.SelectSingleNode(xp)
+        ' Only the shown group is searched, since a service may be in several groups.
+        Dim service as xmlnode = currentGroup.SelectNodes("Service").Cast(Of XmlElement)().FirstOrDefault(Function(s) s.GetAttribute("name") = item.SubItems(1).Text)
         Return Service
     End Function
 

@@ -39,9 +39,13 @@ Public Class ConfigFormTests
                                 form.btnAddGroup.PerformClick()
                                 AddServices(form, "Beta", "Alpha")
                                 form.chkMustHaveAll.Checked = True
+                                form.cboGroups.Text = "Lax"
+                                form.btnAddGroup.PerformClick()
+                                form.cboGroups.SelectedItem = "Web"
                             End Sub)
                  Dim doc = Saved()
                  Assert.Equal("true", doc.SelectSingleNode("//ServiceGroup[@name='Web']/@mustHaveAll").Value)
+                 Assert.Equal("false", doc.SelectSingleNode("//ServiceGroup[@name='Lax']/@mustHaveAll").Value)
                  Assert.Equal({"Beta=Beta", "Alpha=Alpha"}, ServicesIn(doc, "Web"))
                  Assert.Equal({"Beta", "Alpha"}, Item(Tray().Items, "Web").DropDownItems.OfType(Of ToolStripServiceItem).Select(Function(i) i.Text))
              End Sub)
@@ -56,6 +60,7 @@ Public Class ConfigFormTests
                  WithDialog(Sub(form)
                                 form.cboGroups.Text = "Old"
                                 form.btnAddGroup.PerformClick()
+                                AddServices(form, "Gamma", "Alpha")   ' also in Web, which acts on its own
                                 form.cboGroups.Text = "Web"
                                 form.btnAddGroup.PerformClick()
                                 AddServices(form, "Alpha", "Beta", "Gamma")
@@ -66,6 +71,7 @@ Public Class ConfigFormTests
                                 form.btnDown.PerformClick()      ' Gamma, Alpha, Beta
                                 Assert.Equal({"Gamma", "Alpha", "Beta"}, rows.Cast(Of ListViewItem).Select(Function(r) r.Text))
                                 edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(1, "Web server")})
+                                edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(1)})   ' cancelled
                                 edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(2, "Temp")})
                                 edit.Invoke(form.lvwServicesInGroup, {New LabelEditEventArgs(2, "")})
                                 rows(0).Selected = True
