@@ -200,10 +200,6 @@ Module eldeTix
     End Sub
 
     Private Sub GroupRestartClicked(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ToolStripMenuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(ToolStripMenuItem.Tag, ToolStripMenuItem)
-        Dim errorNames As New System.Text.StringBuilder
-
         ' The whole group is stopped first, each service waiting up to 15 seconds, and only then
         ' started again in configuration order.
         GroupStopClicked(sender, e)
