@@ -135,8 +135,8 @@ Module eldeTix
     End Sub
 
     Private Sub GroupStartClicked(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ToolStripMenuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(ToolStripMenuItem.Tag, ToolStripMenuItem)
+        Dim clickedItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(clickedItem.Tag, ToolStripMenuItem)
         Dim errorNames As New System.Text.StringBuilder
         For Each Item In groupToolStripMenuItem.DropDownItems
             ' Only direct children of the group are checked; the All item and separators are
@@ -158,8 +158,8 @@ Module eldeTix
     End Sub
 
     Private Sub GroupStopClicked(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ToolStripMenuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(ToolStripMenuItem.Tag, ToolStripMenuItem)
+        Dim clickedItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(clickedItem.Tag, ToolStripMenuItem)
         Dim errorNames As New System.Text.StringBuilder
         ' Stop and pause walk the group in reverse of configuration order while start walks it
         ' forward, so later-listed services go down before earlier ones.
@@ -180,8 +180,8 @@ Module eldeTix
     End Sub
 
     Private Sub GroupPauseClicked(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ToolStripMenuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(ToolStripMenuItem.Tag, ToolStripMenuItem)
+        Dim clickedItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        Dim groupToolStripMenuItem As ToolStripMenuItem = CType(clickedItem.Tag, ToolStripMenuItem)
         Dim errorNames As New System.Text.StringBuilder
         For toolStripLoop = groupToolStripMenuItem.DropDownItems.Count - 1 To 0 Step -1
             Dim Item As Object = groupToolStripMenuItem.DropDownItems.Item(toolStripLoop)
