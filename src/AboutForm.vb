@@ -1,6 +1,6 @@
 Public Class AboutForm
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWebSite.Click
+    Private Sub btnWebSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWebSite.Click
         Try
             ' Any failure to start the browser is swallowed, so the dialog stays open and shows no
             ' error.
@@ -9,7 +9,7 @@ Public Class AboutForm
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDonate.Click
+    Private Sub btnDonate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDonate.Click
         Try
             Process.Start("http://servicetools.example/donate.php?eldeTix")
         Catch ex As Exception
