@@ -107,7 +107,7 @@ Public Class CreateConfigForm
         ' Contains compares exactly; an existing name adds nothing and just selects that group.
         If Not cboGroups.Items.Contains(cboGroups.Text) Then
             cboGroups.Items.Add(name)
-            dim child As XmlNode
+            dim child As XmlElement
             child = eldeTix.settings.CreateElement("ServiceGroup")
             Dim attr As XmlAttribute
             attr = eldeTix.settings.CreateAttribute("name")
@@ -118,7 +118,7 @@ Public Class CreateConfigForm
             child.Attributes.Append(attr)
             eldeTix.settings.DocumentElement.AppendChild(child)
             eldeTix.SaveSettings()
-            currentGroup = CType(child, XmlElement)
+            currentGroup = child
         End If
         ' The combo is Sorted, so the new group's index must be looked up. Selecting it fires
         ' SelectedIndexChanged, which reloads the list and currentGroup from the XML.
@@ -136,10 +136,10 @@ Public Class CreateConfigForm
         lvwServicesInGroup.Items.Clear()
         
         ' Names are compared as attribute values, so a quote in a name needs no escaping.
-        Dim group As XmlNode = eldeTix.settings.DocumentElement.SelectNodes("ServiceGroup").Cast(Of XmlElement)().FirstOrDefault(Function(g) g.GetAttribute("name") = cboGroups.Text)
+        Dim group As XmlElement = eldeTix.settings.DocumentElement.SelectNodes("ServiceGroup").Cast(Of XmlElement)().FirstOrDefault(Function(g) g.GetAttribute("name") = cboGroups.Text)
         ' currentGroup is set first: setting Checked raises CheckedChanged, which writes the flag
         ' into currentGroup.
-        currentGroup = CType(group, XmlElement)
+        currentGroup = group
         ' mustHaveAll is written by XmlConvert as "true" or "false", which CType converts to
         ' Boolean.
         chkMustHaveAll.Checked = CType(group.Attributes("mustHaveAll").Value, Boolean)
@@ -199,8 +199,7 @@ Public Class CreateConfigForm
         End If
         Dim item As ListViewItem = lvwServicesInGroup.SelectedItems.Item(0)
         ' Only the shown group is searched, since a service may be in several groups.
-        Dim service as xmlnode = currentGroup.SelectNodes("Service").Cast(Of XmlElement)().FirstOrDefault(Function(s) s.GetAttribute("name") = item.SubItems(1).Text)
-        Return Service
+        Return currentGroup.SelectNodes("Service").Cast(Of XmlElement)().FirstOrDefault(Function(s) s.GetAttribute("name") = item.SubItems(1).Text)
     End Function
 
     Private Sub btnRemoveGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveGroup.Click
